@@ -1,0 +1,135 @@
+''' <summary>
+''' The reminder's jobs, each through Form1 as the program shows it, with the stand-ins serving it.
+''' </summary>
+Public Class Form1Tests
+    Implements IClassFixture(Of StandIns), IDisposable
+
+    Private ReadOnly standIns As StandIns
+
+    Public Sub New(standIns As StandIns)
+        Me.standIns = standIns
+        standIns.WriteChain("58000 2026-12-15 10:00:00", "58001 2026-12-15 10:01:30")
+        For Each name In {"popcoin-qt.log", "001.ran", "002.ran"}
+            File.Delete(Path.Combine(standIns.WorkFolder, name))
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        standIns.CloseForms()
+    End Sub
+
+    Private Shared Function Text(form As Form, name As String) As String
+        Return form.Controls(name).Text
+    End Function
+
+    Private Shared Function Timer1(form As Form) As Timer
+        Return form.GetType().GetProperty("Timer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+    End Function
+
+    Private Shared Sub Click(form As Form, name As String)
+        CType(form.Controls(name), Button).PerformClick()
+    End Sub
+
+    ''' <summary>Clicks a check box as the mouse does; setting Checked in code raises no CheckStateChanged under Mono.</summary>
+    Private Shared Sub Click(box As CheckBox)
+        GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub Start_ShowsTheNewestBlockAndItsTime()
+        Dim form = standIns.Show()
+        Assert.Equal("58001", Text(form, "TextBox1").Trim())
+        Assert.Equal("2026-12-15 10:01:30", Text(form, "TextBox3").Trim())
+    End Sub
+
+    <Fact>
+    Public Sub ManualRefresh_ShowsAnAppendedBlock()
+        Dim form = standIns.Show()
+        File.AppendAllText(standIns.ChainFile, "58002 2026-12-15 10:03:05" & vbLf)
+        Click(form, "Button1")
+        Assert.Equal("58002", Text(form, "TextBox1").Trim())
+        Assert.Equal("2026-12-15 10:03:05", Text(form, "TextBox3").Trim())
+    End Sub
+
+    <Fact>
+    Public Sub EpicBlockWarning_TurnsTheTimerOnForGood_AndEachTickRefreshes()
+        Dim form = standIns.Show()
+        Dim box = CType(form.Controls("CheckBox1"), CheckBox)
+        Assert.False(Timer1(form).Enabled)
+        Click(box)
+        Assert.True(Timer1(form).Enabled)
+        Click(box)
+        Assert.True(box.Checked)
+        Assert.True(Timer1(form).Enabled)
+        File.AppendAllText(standIns.ChainFile, "58002 2026-12-15 10:03:05" & vbLf)
+        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Timer1(form), {EventArgs.Empty})
+        Assert.Equal("58002", Text(form, "TextBox1").Trim())
+        Assert.Equal("2026-12-15 10:03:05", Text(form, "TextBox3").Trim())
+    End Sub
+
+    <Fact>
+    Public Sub StartWalletGen_RunsTheWalletWithGen_StaysTicked_AndTurnsTheTimerOn()
+        Dim form = standIns.Show()
+        Dim box = CType(form.Controls("CheckBox2"), CheckBox)
+        Click(box)
+        Assert.Equal("-gen" & Environment.NewLine, standIns.WaitForFile("popcoin-qt.log"))
+        Assert.True(Timer1(form).Enabled)
+        Click(box)
+        Assert.True(box.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub MineScripts_RunTheirBatchfiles_OrSayWhichIsMissing()
+        Dim form = standIns.Show()
+        For Each job In {("Button4", "001"), ("Button5", "002")}
+            Dim script = Path.Combine(standIns.WorkFolder, job.Item2 & ".bat")
+            File.Delete(script)
+            Assert.Equal({"Batchfile """ & job.Item2 & ".bat"" not found.."}, StandIns.Boxes(Sub() Click(form, job.Item1)))
+            File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ran > " & job.Item2 & ".ran" & vbLf)
+            Process.Start("chmod", "+x " & script).WaitForExit()
+            Assert.Empty(StandIns.Boxes(Sub() Click(form, job.Item1)))
+            Assert.Equal("ran" & vbLf, standIns.WaitForFile(job.Item2 & ".ran"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PopcoinWallet_RunsTheWallet_OrSaysItIsMissing()
+        Dim form = standIns.Show()
+        Click(form, "Button9")
+        Assert.Equal(Environment.NewLine, standIns.WaitForFile("popcoin-qt.log"))
+        Dim wallet = Path.Combine(standIns.WorkFolder, "popcoin-qt.exe")
+        File.Move(wallet, wallet & ".away")
+        Try
+            Assert.Equal({"""Popcoin-QT.exe"" not found.."}, StandIns.Boxes(Sub() Click(form, "Button9")))
+        Finally
+            File.Move(wallet & ".away", wallet)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpAndInfoButtons_EachShowTheirText()
+        Dim form = standIns.Show()
+        Dim starts = {("Button2", "Should warn you with a Message Box"), ("Button3", "Try to start the Popcoin Wallet in generate mode"),
+                      ("Button6", "Will start a Batchscript called ""001.bat"""), ("Button7", "Will start a Batchscript called ""002.bat"""),
+                      ("Button8", "Try to start the Popcoin Wallet if present"), ("Button10", "This small tool is a beta testversion.")}
+        For Each help In starts
+            Dim texts = StandIns.Boxes(Sub() Click(form, help.Item1))
+            Assert.Single(texts)
+            Assert.StartsWith(help.Item2, texts(0))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EpicWarning_ComesOnlyOneTo499BlocksBeforeAnEpicBlock()
+        Dim form = standIns.Show()
+        Dim cases = {(59600, " 400"), (59501, " 499"), (59999, " 1"), (69999, " 1"), (79501, " 499"), (89700, " 300"), (99999, " 1"),
+                     (59500, Nothing), (60000, Nothing), (60001, Nothing), (65000, Nothing), (99500, Nothing), (100000, Nothing)}
+        For Each epic In cases
+            standIns.WriteChain(epic.Item1 & " 2026-12-15 11:00:00")
+            Dim expected = If(epic.Item2 Is Nothing, {}, {"Epic Pop Warning: " & epic.Item2 & " Blocks to go.."})
+            Assert.Equal(expected, StandIns.Boxes(Sub() Click(form, "Button1")))
+        Next
+        standIns.WriteChain("59600 2026-12-15 11:00:00")
+        Assert.Equal({"Epic Pop Warning:  400 Blocks to go.."}, StandIns.Boxes(Sub() standIns.Show()))
+    End Sub
+End Class
