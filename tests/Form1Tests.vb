@@ -84,10 +84,10 @@ Public Class Form1Tests
         For Each job In {("Button4", "001"), ("Button5", "002")}
             Dim script = Path.Combine(standIns.WorkFolder, job.Item2 & ".bat")
             File.Delete(script)
-            Assert.Equal({"Batchfile """ & job.Item2 & ".bat"" not found.."}, StandIns.Boxes(Sub() Click(form, job.Item1)))
+            Assert.Equal({"Batchfile """ & job.Item2 & ".bat"" not found.."}, standIns.Boxes(Sub() Click(form, job.Item1)))
             File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ran > " & job.Item2 & ".ran" & vbLf)
             Process.Start("chmod", "+x " & script).WaitForExit()
-            Assert.Empty(StandIns.Boxes(Sub() Click(form, job.Item1)))
+            Assert.Empty(standIns.Boxes(Sub() Click(form, job.Item1)))
             Assert.Equal("ran" & vbLf, standIns.WaitForFile(job.Item2 & ".ran"))
         Next
     End Sub
@@ -95,12 +95,12 @@ Public Class Form1Tests
     <Fact>
     Public Sub PopcoinWallet_RunsTheWallet_OrSaysItIsMissing()
         Dim form = standIns.Show()
-        Click(form, "Button9")
+        Assert.Empty(standIns.Boxes(Sub() Click(form, "Button9")))
         Assert.Equal(Environment.NewLine, standIns.WaitForFile("popcoin-qt.log"))
         Dim wallet = Path.Combine(standIns.WorkFolder, "popcoin-qt.exe")
         File.Move(wallet, wallet & ".away")
         Try
-            Assert.Equal({"""Popcoin-QT.exe"" not found.."}, StandIns.Boxes(Sub() Click(form, "Button9")))
+            Assert.Equal({"""Popcoin-QT.exe"" not found.."}, standIns.Boxes(Sub() Click(form, "Button9")))
         Finally
             File.Move(wallet & ".away", wallet)
         End Try
@@ -113,7 +113,7 @@ Public Class Form1Tests
                       ("Button6", "Will start a Batchscript called ""001.bat"""), ("Button7", "Will start a Batchscript called ""002.bat"""),
                       ("Button8", "Try to start the Popcoin Wallet if present"), ("Button10", "This small tool is a beta testversion.")}
         For Each help In starts
-            Dim texts = StandIns.Boxes(Sub() Click(form, help.Item1))
+            Dim texts = standIns.Boxes(Sub() Click(form, help.Item1))
             Assert.Single(texts)
             Assert.StartsWith(help.Item2, texts(0))
         Next
@@ -122,14 +122,16 @@ Public Class Form1Tests
     <Fact>
     Public Sub EpicWarning_ComesOnlyOneTo499BlocksBeforeAnEpicBlock()
         Dim form = standIns.Show()
-        Dim cases = {(59600, " 400"), (59501, " 499"), (59999, " 1"), (69999, " 1"), (79501, " 499"), (89700, " 300"), (99999, " 1"),
-                     (59500, Nothing), (60000, Nothing), (60001, Nothing), (65000, Nothing), (99500, Nothing), (100000, Nothing)}
+        Dim cases As New List(Of (Integer, String)) From {(59600, " 400"), (65000, Nothing)}
+        For epicBlock = 60000 To 100000 Step 10000
+            cases.AddRange({(epicBlock - 500, Nothing), (epicBlock - 499, " 499"), (epicBlock - 1, " 1"), (epicBlock, Nothing)})
+        Next
         For Each epic In cases
             standIns.WriteChain(epic.Item1 & " 2026-12-15 11:00:00")
             Dim expected = If(epic.Item2 Is Nothing, {}, {"Epic Pop Warning: " & epic.Item2 & " Blocks to go.."})
-            Assert.Equal(expected, StandIns.Boxes(Sub() Click(form, "Button1")))
+            Assert.Equal(expected, standIns.Boxes(Sub() Click(form, "Button1")))
         Next
         standIns.WriteChain("59600 2026-12-15 11:00:00")
-        Assert.Equal({"Epic Pop Warning:  400 Blocks to go.."}, StandIns.Boxes(Sub() standIns.Show()))
+        Assert.Equal({"Epic Pop Warning:  400 Blocks to go.."}, standIns.Boxes(Sub() standIns.Show()))
     End Sub
 End Class

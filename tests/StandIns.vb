@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Starts the stand-ins as start.sh does: the block explorer stand-in on a chain file, the renderer
 ''' stand-in through MONO_BROWSER_ENGINE and http_proxy, and a working folder holding the wallet
-''' stand-in. Form1 is then shown in this process, and message boxes are read and closed.
+''' stand-in. Form1 is then shown in this process, where each message box is read and closed.
 ''' </summary>
 Public Class StandIns
     Implements IDisposable
@@ -10,6 +10,8 @@ Public Class StandIns
     Public ReadOnly WorkFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly explorer As Process
     Private ReadOnly forms As New List(Of Form)
+    Private ReadOnly messages As New List(Of String)
+    Private watcher As Timer
 
     Public Sub New()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -41,28 +43,31 @@ Public Class StandIns
 
     ''' <summary>Shows a new Form1, as the program's start does, and returns it.</summary>
     Public Function Show() As EpicPopReminder.Form1
+        If watcher Is Nothing Then
+            watcher = New Timer With {.Interval = 50}
+            AddHandler watcher.Tick, AddressOf CloseMessageBoxes
+            watcher.Start()
+        End If
         Dim form As New EpicPopReminder.Form1()
         forms.Add(form)
         form.Show()
         Return form
     End Function
 
-    ''' <summary>Runs the action and returns the text of each message box it shows, closing each.</summary>
-    Public Shared Function Boxes(action As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Using watcher As New Timer With {.Interval = 50}
-            AddHandler watcher.Tick,
-                Sub()
-                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                        texts.Add(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-                        box.Close()
-                    Next
-                End Sub
-            watcher.Start()
-            action()
-        End Using
-        Return texts
+    ''' <summary>Runs the action and returns the text of each message box it showed.</summary>
+    Public Function Boxes(action As Action) As List(Of String)
+        Dim before = messages.Count
+        action()
+        Return messages.Skip(before).ToList()
     End Function
+
+    ''' <summary>Reads and closes each open message box, so that none waits for a click.</summary>
+    Private Sub CloseMessageBoxes()
+        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+            messages.Add(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+            box.Close()
+        Next
+    End Sub
 
     ''' <summary>Waits up to ten seconds for a file that a started program writes.</summary>
     Public Function WaitForFile(name As String) As String
@@ -79,6 +84,8 @@ Public Class StandIns
             form.Dispose()
         Next
         forms.Clear()
+        watcher?.Dispose()
+        watcher = Nothing
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
