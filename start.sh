@@ -8,7 +8,7 @@ out=bin/Debug/net48
 chain=$(realpath "${1:-$root/chain.txt}")
 port=${2:-8731}
 for project in src stubs/mono-webkit stubs/BlockExplorer stubs/popcoin-qt; do
-  dotnet build -v q --nologo "$root/$project" > /dev/null
+  dotnet build -v q --nologo -clp:ErrorsOnly "$root/$project"
 done
 if [ ! -f "$chain" ]; then
   now=$(date +%s)

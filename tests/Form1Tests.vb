@@ -35,6 +35,14 @@ Public Class Form1Tests
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Appends a block to the chain, runs the refresh and checks that the form shows that block.</summary>
+    Private Sub ShowsAnAppendedBlockAfter(form As Form, refresh As Action)
+        File.AppendAllText(standIns.ChainFile, "58002 2026-12-15 10:03:05" & vbLf)
+        Assert.Empty(standIns.Boxes(refresh))
+        Assert.Equal("58002", Text(form, "TextBox1").Trim())
+        Assert.Equal("2026-12-15 10:03:05", Text(form, "TextBox3").Trim())
+    End Sub
+
     <Fact>
     Public Sub Start_ShowsTheNewestBlockAndItsTime()
         Dim form = standIns.Show()
@@ -45,10 +53,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ManualRefresh_ShowsAnAppendedBlock()
         Dim form = standIns.Show()
-        File.AppendAllText(standIns.ChainFile, "58002 2026-12-15 10:03:05" & vbLf)
-        Click(form, "Button1")
-        Assert.Equal("58002", Text(form, "TextBox1").Trim())
-        Assert.Equal("2026-12-15 10:03:05", Text(form, "TextBox3").Trim())
+        ShowsAnAppendedBlockAfter(form, Sub() Click(form, "Button1"))
     End Sub
 
     <Fact>
@@ -61,10 +66,7 @@ Public Class Form1Tests
         Click(box)
         Assert.True(box.Checked)
         Assert.True(Timer1(form).Enabled)
-        File.AppendAllText(standIns.ChainFile, "58002 2026-12-15 10:03:05" & vbLf)
-        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Timer1(form), {EventArgs.Empty})
-        Assert.Equal("58002", Text(form, "TextBox1").Trim())
-        Assert.Equal("2026-12-15 10:03:05", Text(form, "TextBox3").Trim())
+        ShowsAnAppendedBlockAfter(form, Sub() GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Timer1(form), {EventArgs.Empty}))
     End Sub
 
     <Fact>
