@@ -15,7 +15,7 @@ Public Class Form1
                 strText = .Body.InnerText
             End With
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
         Return strText
     End Function
@@ -58,26 +58,30 @@ Public Class Form1
         Try
             TextBox2.Text = GetWebBrowserText()
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
 
         ' The block number is read from a fixed spot in the page text: six characters from index
         ' 320, trimmed. Substring throws if the text is shorter than 326 characters, for example
-        ' when it is empty.
-        TextBox1.Text = TextBox2.Text.Substring(320, 6)
-        ' These twenty characters start at index 325, overlapping the last character of the block
-        ' slice. The text needs at least 345 characters.
-        TextBox3.Text = TextBox2.Text.Substring(325, 20)
-        ' Text that is not numeric raises an exception here, before compareblock runs.
-        popblock = Int(Trim(TextBox1.Text))
-        compareblock()
+        ' when it is empty; the error is then shown and the form starts without a block.
+        Try
+            TextBox1.Text = TextBox2.Text.Substring(320, 6)
+            ' These twenty characters start at index 325, overlapping the last character of the block
+            ' slice. The text needs at least 345 characters.
+            TextBox3.Text = TextBox2.Text.Substring(325, 20)
+            ' Text that is not numeric raises an exception here, before compareblock runs.
+            popblock = Int(Trim(TextBox1.Text))
+            compareblock()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         Try
             WebBrowser1.Refresh()
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
         Do Until WebBrowser1.ReadyState = WebBrowserReadyState.Complete
             Application.DoEvents()
@@ -86,13 +90,17 @@ Public Class Form1
         Try
             TextBox2.Text = GetWebBrowserText()
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
 
-        TextBox1.Text = TextBox2.Text.Substring(320, 6)
-        TextBox3.Text = TextBox2.Text.Substring(325, 20)
-        popblock = Int(Trim(TextBox1.Text))
-        compareblock()
+        Try
+            TextBox1.Text = TextBox2.Text.Substring(320, 6)
+            TextBox3.Text = TextBox2.Text.Substring(325, 20)
+            popblock = Int(Trim(TextBox1.Text))
+            compareblock()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         GC.Collect()
     End Sub
 
@@ -104,7 +112,7 @@ Public Class Form1
         Try
             WebBrowser1.Refresh()
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
         Do Until WebBrowser1.ReadyState = WebBrowserReadyState.Complete
             Application.DoEvents()
@@ -113,13 +121,17 @@ Public Class Form1
         Try
             TextBox2.Text = GetWebBrowserText()
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
 
-        TextBox1.Text = TextBox2.Text.Substring(320, 6)
-        TextBox3.Text = TextBox2.Text.Substring(325, 20)
-        popblock = Int(Trim(TextBox1.Text))
-        compareblock()
+        Try
+            TextBox1.Text = TextBox2.Text.Substring(320, 6)
+            TextBox3.Text = TextBox2.Text.Substring(325, 20)
+            popblock = Int(Trim(TextBox1.Text))
+            compareblock()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         GC.Collect()
     End Sub
 

@@ -35,8 +35,14 @@ Public Class Form1Tests
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Appends a block to the chain, runs the refresh and checks that the form shows that block.</summary>
+    ''' <summary>
+    ''' Runs the refresh on a chain with no blocks, whose page is too short to read, which must show the
+    ''' error; then appends a block to the chain, runs it again and checks that the form shows that block.
+    ''' </summary>
     Private Sub ShowsAnAppendedBlockAfter(form As Form, refresh As Action)
+        standIns.WriteChain()
+        Assert.Single(standIns.Boxes(refresh))
+        standIns.WriteChain("58001 2026-12-15 10:01:30")
         File.AppendAllText(standIns.ChainFile, "58002 2026-12-15 10:03:05" & vbLf)
         Assert.Empty(standIns.Boxes(refresh))
         Assert.Equal("58002", Text(form, "TextBox1").Trim())
@@ -48,6 +54,9 @@ Public Class Form1Tests
         Dim form = standIns.Show()
         Assert.Equal("58001", Text(form, "TextBox1").Trim())
         Assert.Equal("2026-12-15 10:01:30", Text(form, "TextBox3").Trim())
+        standIns.WriteChain()
+        Assert.Single(standIns.Boxes(Sub() form = standIns.Show()))
+        Assert.True(form.Visible)
     End Sub
 
     <Fact>
