@@ -92,6 +92,14 @@ Public Class StandIns
         CloseForms()
         explorer.Kill()
         File.Delete(ChainFile)
-        Directory.Delete(WorkFolder, True)
+        ' A wallet stand-in that the last test started may still be writing its log.
+        For attempt = 1 To 100
+            Try
+                Directory.Delete(WorkFolder, True)
+                Exit For
+            Catch ex As IOException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
     End Sub
 End Class
