@@ -198,8 +198,8 @@ Public Class Form1
     End Sub
 
     Private Sub CheckBox2_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox2.CheckStateChanged
-        ' Once ticked, this box cannot be cleared, so the wallet is started only on the first
-        ' tick.
+        ' Once ticked, this box cannot be cleared. A click that clears it ticks it again at once,
+        ' and each of the two changes starts the wallet once more.
         CheckBox2.Checked = True
     End Sub
 
